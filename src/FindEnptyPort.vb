@@ -1,0 +1,102 @@
+Option Explicit On 
+
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Threading
+Imports System.IO
+
+Public Class FindEnptyPort
+    Private port As Integer
+    Public Function getEnptyPort(ByVal startPort As Integer, ByVal endPort As Integer) As Integer
+        Dim i As Integer = startPort
+
+        While i < endPort
+            port = i
+            Try
+                openPort()
+            Catch ex As System.Exception
+                i = i + 1
+                Continue While
+            End Try
+
+            Exit While
+
+        End While
+
+
+        If i < endPort Then
+            Return i
+        Else
+            Return -1
+        End If
+    End Function
+
+
+    Private Sub openPort()
+        Dim netStream As NetworkStream
+        Dim tcpClient As TcpClient
+        Dim th2 As Thread
+        Try
+            Dim fileWriter As StreamReader
+            Dim readText As String
+            Dim listener As New TcpListener(port)
+            listener.Start()
+
+            th2 = New Thread(AddressOf writeSocket)
+            th2.Start()
+            tcpClient = listener.AcceptTcpClient()
+            netStream = tcpClient.GetStream
+            fileWriter = New StreamReader(netStream)
+            listener.Stop()
+            readText = fileWriter.ReadLine()
+
+            If Not readText.Equals("UsefulMailerText") Then
+                Throw New System.Exception
+            End If
+
+        Catch ex As System.Exception
+            Throw New System.Exception
+
+        Finally
+            th2.Abort()
+
+            netStream.Close()
+            tcpClient.Close()
+        End Try
+
+        End Sub
+
+
+    Private Sub writeSocket()
+        Dim clientStream As NetworkStream
+        Dim tcpClient As TcpClient
+        Try
+
+            tcpClient = New TcpClient("localhost", port)
+            clientStream = tcpClient.GetStream()
+
+            ' 送信するデータを用意
+            Dim sendBytes() As Byte
+            Dim length As Integer
+            Dim enc As New System.Text.ASCIIEncoding
+            sendBytes = enc.GetBytes("UsefulMailerText")
+            length = enc.GetByteCount("UsefulMailerText")
+
+            ' データの送信
+            clientStream.Write(sendBytes, 0, length)
+
+        Catch ex As System.Exception
+            Throw New System.Exception
+
+        Finally
+
+            clientStream.Close()
+            tcpClient.Close()
+
+        End Try
+
+
+    End Sub
+
+
+End Class
