@@ -360,7 +360,7 @@ Public Class Wizard1
                 End If
             Case 8
                 'ポート転送機能を有効にしていなかったらパスを分岐
-                wizardAccount.setApopForward(FowardOn.Checked, FowardOn.Checked)
+                wizardAccount.setApopForward(FowardOn.Checked)
                 ' Step 9 is needed only when APOP forwarding is on and POP3 has no SSH local port.
                 ' Otherwise the wizard goes straight to 10 and shows the ports already stored.
                 If FowardOn.Checked And Not wizardAccount.getPOP3Forward Then
