@@ -1,0 +1,103 @@
+Imports System.IO
+Imports System.Text.RegularExpressions
+Imports Xunit
+
+''' <summary>
+''' Through the SSH server that .ci/test starts on 127.0.0.1 (UM_SSH_PORT, UM_SSH_USER, UM_SSH_PASS; its log UM_SSH_LOG).
+''' </summary>
+Public Class SshForwardTests
+
+    Private Function SshAccount(ByVal oneConnection As Boolean) As Account
+        Dim a As New Account
+        a.setMailAddr("taro@example.com")
+        a.setSSHHost("127.0.0.1")
+        a.setSSHPort(CInt(Environment.GetEnvironmentVariable("UM_SSH_PORT")))
+        a.setSshID_Pass(Environment.GetEnvironmentVariable("UM_SSH_USER"), Environment.GetEnvironmentVariable("UM_SSH_PASS"))
+        a.setSshOneConection(oneConnection)
+        a.setApopForward(False)
+        a.setCheckMail(False)
+        Return a
+    End Function
+
+    Private Function SshdLogCount(ByVal pattern As String) As Integer
+        Return Regex.Matches(File.ReadAllText(Environment.GetEnvironmentVariable("UM_SSH_LOG")), pattern).Count
+    End Function
+
+    <Fact>
+    Public Sub Pop3SessionsGoThroughOneSshLogin()
+        Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
+        Dim a As Account = SshAccount(True)
+        a.setPOP3Forward(True)
+        a.setPop3Host("127.0.0.1")
+        a.setPop3Port(peer.Port)
+        a.setLocalPOP3Port(FreePort())
+        Dim logins As Integer = SshdLogCount("Accepted password")
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            For session As Integer = 1 To 2
+                Dim client As New MailClient(a.getLocalPOP3Port)
+                Assert.Equal(Pop3Greeting, client.ReadLine())
+                Assert.Equal("+OK", client.Ask("USER taro"))
+                Assert.Equal("+OK", client.Ask("PASS secret"))
+                Assert.Equal("+OK 3 320", client.Ask("STAT"))
+                Assert.StartsWith("+OK", client.Ask("QUIT"))
+                client.Close()
+            Next
+            Assert.True(peer.Received("PASS secret"))
+            Assert.Equal(logins + 1, SshdLogCount("Accepted password"))
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SmtpSessionLogsInToSshAndClosesItAfterQuit()
+        Dim inData As Boolean = False
+        Dim peer As New MailPeer("220 mail.example ESMTP",
+            Function(line As String) As String
+                If inData Then
+                    If line = "." Then inData = False : Return "250 queued"
+                    Return Nothing
+                End If
+                Select Case line.Split(" "c)(0).ToUpper()
+                    Case "DATA"
+                        inData = True
+                        Return "354 end with ."
+                    Case "QUIT"
+                        Return "221 bye"
+                    Case Else
+                        Return "250 ok"
+                End Select
+            End Function)
+        Dim a As Account = SshAccount(False)
+        a.setSMTPForward(True)
+        a.setSmtpHost("127.0.0.1")
+        a.setSmtpPort(peer.Port)
+        a.setLocalSMTPPort(FreePort())
+        Dim logins As Integer = SshdLogCount("Accepted password")
+        Dim closed As Integer = SshdLogCount("Disconnected from user")
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            Assert.Equal(logins, SshdLogCount("Accepted password"))
+            Dim client As New MailClient(a.getLocalSMTPPort)
+            Assert.Equal("220 mail.example ESMTP", client.ReadLine())
+            Assert.Equal("250 ok", client.Ask("HELO client.example"))
+            Assert.Equal("250 ok", client.Ask("MAIL FROM:<taro@example.com>"))
+            Assert.Equal("250 ok", client.Ask("RCPT TO:<hanako@example.com>"))
+            Assert.Equal("354 end with .", client.Ask("DATA"))
+            Assert.Equal("250 queued", client.Ask("Subject: test" & vbCrLf & vbCrLf & "hello" & vbCrLf & "."))
+            Assert.Equal("221 bye", client.Ask("QUIT"))
+            client.Close()
+            Assert.True(peer.Received("hello"))
+            Assert.Equal(logins + 1, SshdLogCount("Accepted password"))
+            WaitFor(Function() SshdLogCount("Disconnected from user") = closed + 1)
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
+    End Sub
+
+End Class
