@@ -129,7 +129,7 @@ Public Class SmtpForwardService
                     End Try
                 End Try
             Loop
-        Catch ex As ThreadAbortException
+        Finally
             'スレッド停止
             Try
                 ' The relay threads are Nothing if no session was ever accepted, so each abort is

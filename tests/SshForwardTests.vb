@@ -98,6 +98,8 @@ Public Class SshForwardTests
             service.StopService()
             peer.Stop()
         End Try
+        ' Services restart after the settings change: the stopped relay has let go of its local port.
+        WaitFor(Function() New FindEnptyPort().getEnptyPort(a.getLocalSMTPPort, a.getLocalSMTPPort + 1) = a.getLocalSMTPPort)
     End Sub
 
 End Class
