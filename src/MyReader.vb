@@ -54,7 +54,19 @@ Namespace Global.Routrek.UsefulMailer
             channel.SendAsync(Microsoft.DevTunnels.Ssh.Buffer.From(data, offset, length), CancellationToken.None).Wait()
         End Sub
 
+        ''' <summary>
+        ''' EOFを送り、書いたものが相手に届いて相手がチャンネルを終えるのを待ってから(最大5秒)閉じる
+        ''' </summary>
         Public Sub close()
+            Try
+                channel.SendAsync(Microsoft.DevTunnels.Ssh.Buffer.Empty, CancellationToken.None).Wait()
+            Catch e As AggregateException
+                ' 相手が先にチャンネルを閉じていれば、もう送れない
+            End Try
+            Dim limit As DateTime = DateTime.Now.AddSeconds(5)
+            While Not ended And DateTime.Now < limit
+                Thread.Sleep(50)
+            End While
             ended = True
             channel.CloseAsync(CancellationToken.None).Wait()
         End Sub

@@ -53,6 +53,29 @@ Public Class SshForwardTests
     End Sub
 
     <Fact>
+    Public Sub Pop3QuitReachesTheServerBeforeTheSshLoginPerSessionCloses()
+        Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
+        Dim a As Account = SshAccount(False)
+        a.setPOP3Forward(True)
+        a.setPop3Host("127.0.0.1")
+        a.setPop3Port(peer.Port)
+        a.setLocalPOP3Port(FreePort())
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            Dim client As New MailClient(a.getLocalPOP3Port)
+            Assert.Equal(Pop3Greeting, client.ReadLine())
+            Assert.Equal("+OK", client.Ask("DELE 1"))
+            Assert.StartsWith("+OK", client.Ask("QUIT"))
+            client.Close()
+            WaitFor(Function() peer.Received("QUIT"))
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SmtpSessionLogsInToSshAndClosesItAfterQuit()
         Dim inData As Boolean = False
         Dim peer As New MailPeer("220 mail.example ESMTP",
