@@ -287,7 +287,7 @@ Partial Class Setting
         '
         'Button2
         '
-        Me.Button2.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Button2.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.Button2.Location = New System.Drawing.Point(232, 392)
         Me.Button2.Name = "Button2"

@@ -37,8 +37,8 @@ Public Class Setting
     ''' キャンセル
     ''' </summary>
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
-        ' Nothing is written to Account.dat, but setter calls already made by the checkbox and
-        ' port handlers are not undone.
+        ' Nothing is written to Account.dat. The checkbox and port handlers' setter calls are
+        ' thrown away when Form1 reloads Account.dat after this dialog closes with Cancel.
         Me.Close()
     End Sub
 

@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports Xunit
 
 Public Class SettingTests
@@ -43,6 +44,54 @@ Public Class SettingTests
         Dim saved As ArrayList = LoadAccounts()
         Assert.Equal(1, saved.Count)
         Assert.Equal("hanako@example.com", CType(saved(0), Account).getMailAddr)
+    End Sub
+
+    ''' <summary>Acts on the Setting dialog that Form1 is about to open, once it shows, from the dialog's own message loop.</summary>
+    Private Sub WhenSettingOpens(ByVal action As Action(Of Setting))
+        Dim poll As New Timer With {.Interval = 50}
+        AddHandler poll.Tick, Sub()
+                                  Dim setting As Setting = Application.OpenForms.OfType(Of Setting)().FirstOrDefault(Function(f) f.Visible)
+                                  If setting Is Nothing Then Return
+                                  poll.Stop()
+                                  action(setting)
+                              End Sub
+        poll.Start()
+    End Sub
+
+    <Fact>
+    Public Sub CancelThrowsAwayTheChangesThatALaterOkWouldSave()
+        Dim list As ArrayList = SaveTwoAccounts()
+        Dim port As Integer = FreePort()
+        CType(list(1), Account).setApopForward(True)
+        CType(list(1), Account).setLocalPOP3Port(port)
+        Call New AccountFile().SaveAll(list, "Account.dat")
+
+        Dim form As New Form1
+        form.Show()
+        Try
+            Dim rows As ListView = CType(Find(form, "ListView1"), ListView)
+            rows.Items(1).Selected = True
+            WhenSettingOpens(Sub(setting)
+                                 CType(Find(setting, "ApopForward"), CheckBox).Checked = False
+                                 CType(Find(setting, "Button2"), Button).PerformClick()
+                             End Sub)
+            CType(Find(form, "Button1"), Button).PerformClick()
+            ' The window has hidden itself to the tray meanwhile: the user shows it again.
+            form.Show()
+            rows.Items(0).Selected = True
+            WhenSettingOpens(Sub(setting)
+                                 Find(setting, "pop3Host").Text = "pop2.example.com"
+                                 CType(Find(setting, "Button1"), Button).PerformClick()
+                             End Sub)
+            CType(Find(form, "Button1"), Button).PerformClick()
+
+            Dim saved As ArrayList = LoadAccounts()
+            Assert.Equal("pop2.example.com", CType(saved(0), Account).getPop3Host)
+            Assert.True(CType(saved(1), Account).getApopForward)
+            Assert.Equal(port, CType(saved(1), Account).getLocalPOP3Port)
+        Finally
+            form.Close()
+        End Try
     End Sub
 
 End Class
