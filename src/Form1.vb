@@ -201,6 +201,7 @@ Partial Public Class Form1
 
     Private Sub MenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem9.Click
 
+        NotifyIcon1.Dispose()
         End
         Form1_Closed(Nothing, Nothing)
 
@@ -208,6 +209,7 @@ Partial Public Class Form1
 
     Private Sub MenuItem12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem12.Click
 
+        NotifyIcon1.Dispose()
         End
         Form1_Closed(Nothing, Nothing)
 
