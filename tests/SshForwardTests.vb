@@ -19,6 +19,15 @@ Public Class SshForwardTests
         Return a
     End Function
 
+    Private Function Pop3Account(ByVal peer As MailPeer, ByVal oneConnection As Boolean) As Account
+        Dim a As Account = SshAccount(oneConnection)
+        a.setPOP3Forward(True)
+        a.setPop3Host("127.0.0.1")
+        a.setPop3Port(peer.Port)
+        a.setLocalPOP3Port(FreePort())
+        Return a
+    End Function
+
     Private Function SshdLogCount(ByVal pattern As String) As Integer
         Return Regex.Matches(File.ReadAllText(Environment.GetEnvironmentVariable("UM_SSH_LOG")), pattern).Count
     End Function
@@ -26,11 +35,7 @@ Public Class SshForwardTests
     <Fact>
     Public Sub Pop3SessionsGoThroughOneSshLogin()
         Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
-        Dim a As Account = SshAccount(True)
-        a.setPOP3Forward(True)
-        a.setPop3Host("127.0.0.1")
-        a.setPop3Port(peer.Port)
-        a.setLocalPOP3Port(FreePort())
+        Dim a As Account = Pop3Account(peer, True)
         Dim logins As Integer = SshdLogCount("Accepted password")
         Dim service As New Service(a)
         service.StartService()
@@ -55,11 +60,7 @@ Public Class SshForwardTests
     <Fact>
     Public Sub Pop3QuitReachesTheServerBeforeTheSshLoginPerSessionCloses()
         Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
-        Dim a As Account = SshAccount(False)
-        a.setPOP3Forward(True)
-        a.setPop3Host("127.0.0.1")
-        a.setPop3Port(peer.Port)
-        a.setLocalPOP3Port(FreePort())
+        Dim a As Account = Pop3Account(peer, False)
         Dim service As New Service(a)
         service.StartService()
         Try
