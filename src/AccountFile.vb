@@ -27,8 +27,12 @@ Public Class AccountFile
             MessageBox.Show("設定ファイル(" + filename + ")に書き込めませんでした", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         Finally
-            fileWriter.Close()
-            fileStream.Close()
+            If Not fileWriter Is Nothing Then
+                fileWriter.Close()
+            End If
+            If Not fileStream Is Nothing Then
+                fileStream.Close()
+            End If
         End Try
     End Sub
 
@@ -50,8 +54,12 @@ Public Class AccountFile
 
         Finally
 
-            fileWriter.Close()
-            fileStream.Close()
+            If Not fileWriter Is Nothing Then
+                fileWriter.Close()
+            End If
+            If Not fileStream Is Nothing Then
+                fileStream.Close()
+            End If
 
 
         End Try

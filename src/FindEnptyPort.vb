@@ -44,6 +44,12 @@ Public Class FindEnptyPort
 
             th2 = New Thread(AddressOf writeSocket)
             th2.Start()
+            '書き込み側が接続できなかったときは、来ない接続を待たない
+            th2.Join()
+            If Not listener.Pending() Then
+                listener.Stop()
+                Throw New System.Exception
+            End If
             tcpClient = listener.AcceptTcpClient()
             netStream = tcpClient.GetStream
             fileWriter = New StreamReader(netStream)
@@ -86,12 +92,16 @@ Public Class FindEnptyPort
             clientStream.Write(sendBytes, 0, length)
 
         Catch ex As System.Exception
-            Throw New System.Exception
+            '別スレッドなので投げ直さない。接続がないことはopenPortが見る
 
         Finally
 
-            clientStream.Close()
-            tcpClient.Close()
+            If Not clientStream Is Nothing Then
+                clientStream.Close()
+            End If
+            If Not tcpClient Is Nothing Then
+                tcpClient.Close()
+            End If
 
         End Try
 

@@ -186,6 +186,8 @@ Partial Public Class Form1
         Dim frmSetting As New Setting(accountList, CInt(listViewSelect.Item(0)))
 
         f = frmSetting.ShowDialog
+        ' Setting never closes with OK: OK, Cancel and delete all end in Me.Close (Cancel), so
+        ' Account.dat is reloaded and the services restart with what it holds after each of them.
         If f <> DialogResult.OK Then
             Call StopService()
             Call StartService()

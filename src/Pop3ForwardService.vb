@@ -77,8 +77,9 @@ Public Class Pop3ForwardService
                     localThread.Name = "Pop3LocalThread"
                     serverThread.Start()
                     localThread.Start()
-                    serverThread.Join(60000)
-                    localThread.Join(60000)
+                    'どちらのスレッドも終わるときにもう一方を止めるので、時間で打ち切らずに待つ
+                    serverThread.Join()
+                    localThread.Join()
                 Catch e As SocketException
                     MessageBox.Show("ソケットに書き込み中にえらーが発生しました。" & vbCrLf & e.ToString, "UserfulMailer")
                 Finally

@@ -156,12 +156,10 @@ Public Class Setting
         End If
         account.setPop3Host(pop3Host.Text)
 
-        If pop3Port.Text.Equals("") Then
+        If Not Integer.TryParse(pop3Port.Text, Nothing) Then
             showMessage("受信(pop3)メールサーバのポート番号が入力されていません。")
             Return
         End If
-        ' Only emptiness is checked. The text must also parse as an Int32, or Convert.ToInt32
-        ' throws.
         account.setPop3Port(Convert.ToInt32(pop3Port.Text))
 
         If smtpHost.Text.Equals("") Then
@@ -170,7 +168,7 @@ Public Class Setting
         End If
         account.setSmtpHost(smtpHost.Text)
 
-        If smtpPort.Text.Equals("") Then
+        If Not Integer.TryParse(smtpPort.Text, Nothing) Then
             showMessage("送信(smtp)メールサーバのポート番号が入力されていません。")
             Return
         End If
@@ -188,7 +186,7 @@ Public Class Setting
             End If
             account.setSSHHost(sshHost.Text)
 
-            If sshPort.Text.Equals("") Then
+            If Not Integer.TryParse(sshPort.Text, Nothing) Then
                 showMessage("SSHサーバのポート番号が入力されていません。")
                 Return
             End If
@@ -229,8 +227,11 @@ Public Class Setting
         End If
 
         account.setApop(apop1.Checked)
-        ' The interval is read even when mail checking is off, and its text must parse as an
-        ' integer.
+        ' The interval is read even when mail checking is off.
+        If Not Integer.TryParse(interval.Text, Nothing) Then
+            showMessage("メールチェックの間隔が入力されていません。")
+            Return
+        End If
         account.setInterVal(Convert.ToInt32(interval.Text))
         account.setNoReadMail(readMail.Checked)
         account.setApopForward(ApopForward.Checked)

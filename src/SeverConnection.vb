@@ -31,7 +31,7 @@ Public Class SeverConnection
         pop3Reader = New MyReader()
 
         Dim sshPara As SSHConnectionParameter = New SSHConnectionParameter()
-        sshPara.Protocol = SSHProtocol.SSH1
+        sshPara.Protocol = SSHProtocol.SSH2
         sshPara.AuthenticationType = AuthenticationType.Password
         sshPara.UserName = account.getsshID
         sshPara.Password = account.getsshPass
@@ -42,6 +42,9 @@ Public Class SeverConnection
             Dim netStream As NetworkStream = sshSock.GetStream()
             sshcon = New MySSH1Connection(sshPara, netStream, mainReader, smtpReader, pop3Reader)
         Catch e As Exception
+            If (Not sshSock Is Nothing) Then
+                sshSock.Close()
+            End If
             MessageBox.Show("SSHサーバに接続できませんでした。" & vbCrLf & e.ToString, "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
@@ -51,6 +54,7 @@ Public Class SeverConnection
             Return
         End If
         If (Not mainReader.Abilable()) Then
+            sshSock.Close()
             sshcon = Nothing
             Return
         End If
@@ -185,20 +189,33 @@ Public Class SeverConnection
             End While
             smtpReader.read(data, offset, length)
         Else
-            smtpNetStream.Read(data, offset, length)
+            length = smtpNetStream.Read(data, offset, length)
         End If
     End Sub
 
+    '読んだバイト数だけを、行末(LF)が来るか接続が終わるまで読み足す
     Public Function readPop3Line() As String
         Dim data(1024) As Byte
-        readPop3(data, 0, data.Length)
-        Return System.Text.Encoding.ASCII.GetString(data)
+        Dim line As String = ""
+        Dim length As Integer
+        Do
+            length = data.Length
+            readPop3(data, 0, length)
+            line &= System.Text.Encoding.ASCII.GetString(data, 0, length)
+        Loop Until line.EndsWith(vbLf) Or length = 0
+        Return line
     End Function
 
     Public Function readSMTPLine() As String
         Dim data(1024) As Byte
-        readSmtp(data, 0, data.Length)
-        Return System.Text.Encoding.ASCII.GetString(data)
+        Dim line As String = ""
+        Dim length As Integer
+        Do
+            length = data.Length
+            readSmtp(data, 0, length)
+            line &= System.Text.Encoding.ASCII.GetString(data, 0, length)
+        Loop Until line.EndsWith(vbLf) Or length = 0
+        Return line
     End Function
 
     Public Sub writePop3(ByRef data() As Byte, ByRef offset As Integer, ByRef length As Integer)

@@ -106,11 +106,11 @@ Public Class SmtpForwardService
                     serverThread.Start()
                     localThread.Start()
 
-                    ' Each join waits at most 60 seconds, so a session can hold this loop for up
-                    ' to 120 seconds. The Finally block then closes the streams under any relay
-                    ' thread still running.
+                    ' The client's side ends on QUIT, on a disconnect or after 60 seconds without a
+                    ' line, so it is waited for however long the session lasts. The server then has
+                    ' 60 seconds for its closing reply before the Finally block closes the streams.
+                    localThread.Join()
                     serverThread.Join(60000)
-                    localThread.Join(60000)
 
                 Catch ex As SocketException
                     'ソケットに書き込み中にエラー

@@ -34,6 +34,12 @@ Public Class VerInfo
 
     End Sub
 
+    Private Sub VerInfo_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
+        If Not MyBase.BackgroundImage Is Nothing Then
+            MyBase.BackgroundImage.Dispose()
+        End If
+    End Sub
+
     Private Sub VerInfo_click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Click
         Me.Close()
     End Sub

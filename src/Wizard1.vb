@@ -200,9 +200,9 @@ Public Class Wizard1
                     state = 6
                 End If
             Case 10
-                ' Going back from 10 leads to 9 whenever the stored APOP forwarding flag is on,
-                ' and to 8 otherwise.
-                If wizardAccount.getApopForward Then
+                ' Going back from 10 leads to 9 when step 8 went on to it (APOP forwarding on and
+                ' POP3 not forwarded through SSH), and to 8 otherwise.
+                If wizardAccount.getApopForward And Not wizardAccount.getPOP3Forward Then
                     state -= 1
                 Else
                     state = 8
@@ -235,9 +235,9 @@ Public Class Wizard1
                     MessageBox.Show("受信(POP3)サーバ名が入力されていません。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ElseIf SmtpServer.Text.Equals("") Then
                     MessageBox.Show("送信(SMTP)サーバ名が入力されていません。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                ElseIf Pop3Port.Text.Equals("") Then
+                ElseIf Not Integer.TryParse(Pop3Port.Text, Nothing) Then
                     MessageBox.Show("受信(POP3)サーバのポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                ElseIf SmtpPort.Text.Equals("") Then
+                ElseIf Not Integer.TryParse(SmtpPort.Text, Nothing) Then
                     MessageBox.Show("送信(SMTP)サーバのポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Else
                     wizardAccount.setPop3Host(PopServer.Text)
@@ -251,10 +251,15 @@ Public Class Wizard1
                 '初期化
                 wizardAccount.setPOP3Forward(OnSSHPOP3Forward.Checked)
                 wizardAccount.setSMTPForward(OnSSHSMTPForward.Checked)
-                ' Both local ports are reset to 0 on every pass through step 3. Later steps read 0
-                ' as "no local port" when choosing which lines of the final summary to show.
+                ' Both local ports are reset to 0, and their lines of the final summary hidden, on
+                ' every pass through step 3. Later steps read 0 as "no local port" when choosing
+                ' which lines of the final summary to show.
                 wizardAccount.setLocalPOP3Port(0)
                 wizardAccount.setLocalSMTPPort(0)
+                L1003.Visible = False
+                L1004.Visible = False
+                L1005.Visible = False
+                L1006.Visible = False
                 LocalSMTPPort.Enabled = wizardAccount.getSMTPForward()
                 LocalPOP3Port.Enabled = wizardAccount.getPOP3Forward()
 
@@ -296,7 +301,7 @@ Public Class Wizard1
                     End If
                 Else
                     If wizardAccount.getPOP3Forward Then
-                        If LocalPOP3Port.Text.Equals("") Then
+                        If Not Integer.TryParse(LocalPOP3Port.Text, Nothing) Then
                             MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             errorflg = False
                         Else
@@ -304,7 +309,7 @@ Public Class Wizard1
                         End If
                     End If
                     If wizardAccount.getSMTPForward Then
-                        If LocalSMTPPort.Text.Equals("") Then
+                        If Not Integer.TryParse(LocalSMTPPort.Text, Nothing) Then
                             MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             errorflg = False
                         Else
@@ -321,7 +326,7 @@ Public Class Wizard1
                 'SSH設定
                 If SSHHost.Text.Equals("") Then
                     MessageBox.Show("サーバ名を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                ElseIf SSHPort.Text.Equals("") Then
+                ElseIf Not Integer.TryParse(SSHPort.Text, Nothing) Then
                     MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ElseIf SshID.Text.Equals("") Then
                     MessageBox.Show("ユーザ名を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -338,7 +343,12 @@ Public Class Wizard1
                 End If
             Case 6
                 'メールチェック機能
-                wizardAccount.setCheckMail(MailCheckOn.Checked, Integer.Parse(CStr(TimeInterval.SelectedItem)), readMail.Checked)
+                Dim interval As Integer
+                If Not Integer.TryParse(TimeInterval.Text, interval) And MailCheckOn.Checked Then
+                    MessageBox.Show("チェック間隔を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                    Return
+                End If
+                wizardAccount.setCheckMail(MailCheckOn.Checked, interval, readMail.Checked)
                 If MailCheckOn.Checked Then
                     '有効
                     state += 1
@@ -400,7 +410,7 @@ Public Class Wizard1
                         MessageBox.Show("空きポートの自動検出に失敗しました。手動で設定してください。" & vbCrLf & "なおアンチウィルスソフトなどでファイアウォールを使用している場合は任意のポートを空けて手動設定してください。詳しくは付属のヘルプをお読みください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Question)
                     End If
                 Else
-                    If ApopLocalPort.Text.Equals("") Then
+                    If Not Integer.TryParse(ApopLocalPort.Text, Nothing) Then
                         MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Else
                         wizardAccount.setLocalPOP3Port(Integer.Parse(ApopLocalPort.Text))

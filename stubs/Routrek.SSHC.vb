@@ -1,11 +1,11 @@
 ' Stand-in for the Routrek.SSHC library (an outside SSH client library that no registry serves).
 ' It holds only what SeverConnection sets: the connection parameter and its two enums.
 ' The connection itself is made by Routrek.UsefulMailer.MySSH1Connection with Microsoft.DevTunnels.Ssh,
-' which speaks SSH2: no SSH1 server or library can be had, so SSHProtocol.SSH1 is only a name here.
+' which speaks SSH2, the protocol that SeverConnection asks for.
 Namespace Global.Routrek.SSHC
 
     Public Enum SSHProtocol
-        SSH1
+        SSH2
     End Enum
 
     Public Enum AuthenticationType

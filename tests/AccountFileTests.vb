@@ -27,4 +27,12 @@ Public Class AccountFileTests
         Assert.DoesNotContain("pop3-secret", System.IO.File.ReadAllText(file))
     End Sub
 
+    <Fact>
+    Public Sub AFileThatCannotBeOpenedGivesItsWarning()
+        Dim file As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName(), "Account.dat")
+        Dim list As New ArrayList({New Account})
+        Assert.Equal(1, MessageBoxesShownBy(Sub() Call New AccountFile().SaveAll(list, file)))
+        Assert.Equal(1, MessageBoxesShownBy(Sub() Call New AccountFile().AddAccount(New Account, file)))
+    End Sub
+
 End Class

@@ -50,6 +50,23 @@ Public Class MailServiceTests
     End Sub
 
     <Fact>
+    Public Sub MailCheckReadsRepliesThatArriveInPieces()
+        Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
+        peer.SplitReplies = True
+        Dim a As Account = Pop3Account(peer, True)
+        a.setCheckMail(True, 0, False)
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            Assert.Equal("3件の新着メール", ReadNotice(a, 10)(1))
+            Assert.True(peer.Received("APOP taro " & ApopDigest("secret")))
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub MailCheckWithUserPassKeepsTellingOfUnreadMail()
         Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
         Dim a As Account = Pop3Account(peer, False)
@@ -86,6 +103,32 @@ Public Class MailServiceTests
             Assert.Equal("+OK 28 octets", client.Ask("RETR 1"))
             Assert.Equal({"Subject: test", "", "hello", "."}, {client.ReadLine(), client.ReadLine(), client.ReadLine(), client.ReadLine()})
             Assert.StartsWith("+OK", client.Ask("QUIT"))
+            client.Close()
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Pop3RelaySessionOfOverTwoMinutesIsNotCutOff()
+        Dim peer As New MailPeer(Pop3Greeting, AddressOf Pop3Answer)
+        Dim a As Account = Pop3Account(peer, False)
+        a.setApopForward(True)
+        a.setLocalPOP3Port(FreePort())
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            Dim client As New MailClient(a.getLocalPOP3Port)
+            Assert.Equal(Pop3Greeting, client.ReadLine())
+            client.Ask("USER taro")
+            Assert.Equal("+OK", client.Ask("PASS secret"))
+            ' A command every 42 seconds, within the relay's 60-second wait for the client's next line
+            For i As Integer = 1 To 3
+                System.Threading.Thread.Sleep(42000)
+                Assert.Equal("+OK", client.Ask("NOOP"))
+            Next
+            Assert.Equal("+OK 3 320", client.Ask("STAT"))
             client.Close()
         Finally
             service.StopService()

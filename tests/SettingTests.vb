@@ -35,6 +35,21 @@ Public Class SettingTests
     End Sub
 
     <Fact>
+    Public Sub OkWarnsOfAPortOrIntervalThatIsNoNumber()
+        Dim list As ArrayList = SaveTwoAccounts()
+        Dim setting As New Setting(list, 1)
+        setting.Show()
+        Dim ok As Button = CType(Find(setting, "Button1"), Button)
+        Find(setting, "pop3Port").Text = "abc"
+        Assert.Equal(1, MessageBoxesShownBy(AddressOf ok.PerformClick))
+        Find(setting, "pop3Port").Text = "110"
+        Find(setting, "interval").Text = ""
+        Assert.Equal(1, MessageBoxesShownBy(AddressOf ok.PerformClick))
+        Assert.True(setting.Visible)
+        setting.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeleteRemovesTheAccountFromAccountDat()
         Dim list As ArrayList = SaveTwoAccounts()
         Dim setting As New Setting(list, 0)

@@ -76,30 +76,38 @@ Public Class SshForwardTests
         End Try
     End Sub
 
-    <Fact>
-    Public Sub SmtpSessionLogsInToSshAndClosesItAfterQuit()
-        Dim inData As Boolean = False
-        Dim peer As New MailPeer("220 mail.example ESMTP",
-            Function(line As String) As String
-                If inData Then
-                    If line = "." Then inData = False : Return "250 queued"
-                    Return Nothing
-                End If
-                Select Case line.Split(" "c)(0).ToUpper()
-                    Case "DATA"
-                        inData = True
-                        Return "354 end with ."
-                    Case "QUIT"
-                        Return "221 bye"
-                    Case Else
-                        Return "250 ok"
-                End Select
-            End Function)
+    Private inData As Boolean
+
+    ''' <summary>An SMTP server's answers; the lines of a message get none.</summary>
+    Private Function SmtpAnswer(ByVal line As String) As String
+        If inData Then
+            If line = "." Then inData = False : Return "250 queued"
+            Return Nothing
+        End If
+        Select Case line.Split(" "c)(0).ToUpper()
+            Case "DATA"
+                inData = True
+                Return "354 end with ."
+            Case "QUIT"
+                Return "221 bye"
+            Case Else
+                Return "250 ok"
+        End Select
+    End Function
+
+    Private Function SmtpAccount(ByVal peer As MailPeer) As Account
         Dim a As Account = SshAccount(False)
         a.setSMTPForward(True)
         a.setSmtpHost("127.0.0.1")
         a.setSmtpPort(peer.Port)
         a.setLocalSMTPPort(FreePort())
+        Return a
+    End Function
+
+    <Fact>
+    Public Sub SmtpSessionLogsInToSshAndClosesItAfterQuit()
+        Dim peer As New MailPeer("220 mail.example ESMTP", AddressOf SmtpAnswer)
+        Dim a As Account = SmtpAccount(peer)
         Dim logins As Integer = SshdLogCount("Accepted password")
         Dim closed As Integer = SshdLogCount("Disconnected from user")
         Dim service As New Service(a)
@@ -124,6 +132,33 @@ Public Class SshForwardTests
         End Try
         ' Services restart after the settings change: the stopped relay has let go of its local port.
         WaitFor(Function() New FindEnptyPort().getEnptyPort(a.getLocalSMTPPort, a.getLocalSMTPPort + 1) = a.getLocalSMTPPort)
+    End Sub
+
+    <Fact>
+    Public Sub SmtpSessionOfOverTwoMinutesIsNotCutOff()
+        Dim peer As New MailPeer("220 mail.example ESMTP", AddressOf SmtpAnswer)
+        Dim a As Account = SmtpAccount(peer)
+        Dim service As New Service(a)
+        service.StartService()
+        Try
+            Dim client As New MailClient(a.getLocalSMTPPort)
+            Assert.Equal("220 mail.example ESMTP", client.ReadLine())
+            Assert.Equal("250 ok", client.Ask("HELO client.example"))
+            ' A command every 42 seconds, within the relay's 60-second wait for the client's next line
+            For i As Integer = 1 To 3
+                System.Threading.Thread.Sleep(42000)
+                Assert.Equal("250 ok", client.Ask("NOOP"))
+            Next
+            Assert.Equal("250 ok", client.Ask("MAIL FROM:<taro@example.com>"))
+            Assert.Equal("250 ok", client.Ask("RCPT TO:<hanako@example.com>"))
+            Assert.Equal("354 end with .", client.Ask("DATA"))
+            Assert.Equal("250 queued", client.Ask("Subject: test" & vbCrLf & vbCrLf & "hello" & vbCrLf & "."))
+            Assert.Equal("221 bye", client.Ask("QUIT"))
+            client.Close()
+        Finally
+            service.StopService()
+            peer.Stop()
+        End Try
     End Sub
 
 End Class

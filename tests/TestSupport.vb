@@ -1,5 +1,6 @@
 Imports System.Collections.Generic
 Imports System.IO
+Imports System.Linq
 Imports System.Net
 Imports System.Net.Sockets
 Imports System.Text
@@ -39,6 +40,25 @@ Module TestSupport
             Thread.Sleep(50)
         End While
     End Sub
+
+    ''' <summary>Runs action, closing each message box that it shows as the user does with OK; gives back how many showed.</summary>
+    Public Function MessageBoxesShownBy(ByVal action As Action) As Integer
+        Dim closed As New List(Of Form)
+        Dim poll As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler poll.Tick, Sub()
+                                  For Each box As Form In Application.OpenForms.OfType(Of Form)().Where(Function(f) f.Visible AndAlso f.GetType().Name = "MessageBoxForm" AndAlso Not closed.Contains(f)).ToList()
+                                      closed.Add(box)
+                                      box.Close()
+                                  Next
+                              End Sub
+        poll.Start()
+        Try
+            action()
+        Finally
+            poll.Stop()
+        End Try
+        Return closed.Count
+    End Function
 
     Public Function LoadAccounts() As ArrayList
         Dim list As New ArrayList
@@ -88,6 +108,8 @@ Module TestSupport
     Public Class MailPeer
         Public ReadOnly Port As Integer
         Public ReadOnly Lines As New List(Of String)
+        ''' <summary>Sends each greeting and answer in two pieces, the second a moment after the first.</summary>
+        Public SplitReplies As Boolean
         Private listener As New TcpListener(IPAddress.Loopback, 0)
 
         Public Sub New(ByVal greeting As String, ByVal answer As Func(Of String, String))
@@ -129,7 +151,12 @@ Module TestSupport
         Private Sub Send(ByVal stream As NetworkStream, ByVal text As String)
             If text Is Nothing Then Return
             Dim data As Byte() = Encoding.ASCII.GetBytes(text & vbCrLf)
-            stream.Write(data, 0, data.Length)
+            Dim first As Integer = If(SplitReplies, data.Length \ 2, data.Length)
+            stream.Write(data, 0, first)
+            If first < data.Length Then
+                Thread.Sleep(200)
+                stream.Write(data, first, data.Length - first)
+            End If
         End Sub
 
         Public Sub [Stop]()

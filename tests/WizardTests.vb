@@ -21,6 +21,10 @@ Public Class WizardTests
         CType(Find(wizard, "NextButton"), Button).PerformClick()
     End Sub
 
+    Private Sub BackStep()
+        CType(Find(wizard, "BeforeButton"), Button).PerformClick()
+    End Sub
+
     ''' <summary>Steps 1 and 2: the address and the mail servers.</summary>
     Private Sub StartWizard()
         EnterWorkFolder()
@@ -59,6 +63,10 @@ Public Class WizardTests
         Enter("UserPass", "pop3-secret")
         NextStep()
         NextStep()
+        ' Back from 10 leads to 8, which went past 9
+        BackStep()
+        Assert.EndsWith("APOP認証機能", Find(wizard, "Title").Text)
+        NextStep()
         NextStep()
 
         Dim accounts As ArrayList = LoadAccounts()
@@ -75,6 +83,28 @@ Public Class WizardTests
         Assert.Equal("pop3-secret", a.getPop3Pass)
         Assert.Equal(10, a.getInterval)
         Assert.False(wizard.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub PortThatIsNoNumberAndMissingIntervalAreWarnedOf()
+        StartWizard()
+        BackStep()
+        Enter("Pop3Port", "abc")
+        Assert.Equal(1, MessageBoxesShownBy(AddressOf NextStep))
+        Assert.EndsWith("受信・送信用サーバ", Find(wizard, "Title").Text)
+        Enter("Pop3Port", "110")
+        NextStep()
+        Check("OnSSHPOP3Forward", False)
+        Check("OnSSHSMTPForward", False)
+        NextStep()
+        ' 6: no interval chosen: a warning with mail check on, none with it off
+        CType(Find(wizard, "TimeInterval"), ComboBox).SelectedIndex = -1
+        Enter("TimeInterval", "")
+        Assert.Equal(1, MessageBoxesShownBy(AddressOf NextStep))
+        Assert.EndsWith("メールチェック機能", Find(wizard, "Title").Text)
+        Check("MailCheckOff", True)
+        NextStep()
+        Assert.EndsWith("APOP認証機能", Find(wizard, "Title").Text)
     End Sub
 
     <Fact>
