@@ -48,10 +48,9 @@ Public Class CheckService
         Dim quitCom As String = "quit" & vbCrLf
         Dim quitComBytes As Byte() = sendASCII.GetBytes(quitCom)
         Dim quitComByteLength As Integer = sendASCII.GetByteCount(quitCom)
-        Dim recive(1024) As Byte
         Dim checkNumMail As String
-        Dim checkNumMailBytes() As Byte
-        Dim checkNumMailByteLength As Integer
+        Dim apopComBytes() As Byte
+        Dim apopComByteLength As Integer
         Dim numMailTemp As Integer
         Dim numMailTempCharArray(0) As Char
         numMailTempCharArray(0) = " "
@@ -62,23 +61,23 @@ Public Class CheckService
                 Thread.Sleep(account.getInterval * 1000 * 60)
                 Try
                     connect.connectPop3()
-                    Dim tempRe As String = connect.readPop3Line
+                    Dim greeting As String = connect.readPop3Line
                     If account.getApop Then
-                        Dim timeStamp As String = md5make(tempRe, account.getPop3Pass)
-                        Dim checkNumMailTemp As String = "APOP " & account.getPop3ID & " " & timeStamp & vbCrLf
-                        checkNumMailBytes = sendASCII.GetBytes(checkNumMailTemp)
-                        checkNumMailByteLength = sendASCII.GetByteCount(checkNumMailTemp)
-                        connect.writePop3(checkNumMailBytes, 0, checkNumMailByteLength)
+                        Dim digest As String = md5make(greeting, account.getPop3Pass)
+                        Dim apopCom As String = "APOP " & account.getPop3ID & " " & digest & vbCrLf
+                        apopComBytes = sendASCII.GetBytes(apopCom)
+                        apopComByteLength = sendASCII.GetByteCount(apopCom)
+                        connect.writePop3(apopComBytes, 0, apopComByteLength)
                     Else
                         connect.writePop3(userComBytes, 0, userComByteLength)
-                        Dim tempReee As String = connect.readPop3Line
-                        Dim passComTemp As String = "PASS " & account.getPop3Pass() & vbCrLf
-                        Dim passComBytes As Byte() = sendASCII.GetBytes(passComTemp)
-                        Dim passComByteLength As Integer = sendASCII.GetByteCount(passComTemp)
+                        connect.readPop3Line()
+                        Dim passCom As String = "PASS " & account.getPop3Pass() & vbCrLf
+                        Dim passComBytes As Byte() = sendASCII.GetBytes(passCom)
+                        Dim passComByteLength As Integer = sendASCII.GetByteCount(passCom)
                         connect.writePop3(passComBytes, 0, passComByteLength)
                     End If
 
-                    Dim tempRee As String = connect.readPop3Line
+                    connect.readPop3Line()
 
                     connect.writePop3(statComBytes, 0, statComByteLength)
                     checkNumMail = connect.readPop3Line
