@@ -39,7 +39,6 @@ Public Class Pop3ForwardService
     End Sub
 
     Public Sub WaitFunction()
-        Dim recieve(1024) As Byte
         Dim listner As TcpListener
         Try
             listner = New TcpListener(account.getLocalPOP3Port)
@@ -61,12 +60,12 @@ Public Class Pop3ForwardService
                         localStream = New NetworkStream(localSock)
                         'listner.Stopでも接続したソケットは切れないので...
                         listner.Stop()
-                        Dim listnerName As String = CType(localSock.RemoteEndPoint, System.Net.IPEndPoint).Address.ToString
-                        If listnerName.Equals("127.0.0.1") Then
+                        Dim clientAddress As String = CType(localSock.RemoteEndPoint, System.Net.IPEndPoint).Address.ToString
+                        If clientAddress.Equals("127.0.0.1") Then
                             Exit While
                         Else
                             localSock.Close()
-                            MessageBox.Show(listnerName & "から不正なアクセスがありました。接続をキャンセルしました。", "UsefulMailer")
+                            MessageBox.Show(clientAddress & "から不正なアクセスがありました。接続をキャンセルしました。", "UsefulMailer")
                         End If
                     End While
 
@@ -162,7 +161,7 @@ Public Class Pop3ForwardService
         len = 0
         Dim temp As String
         Dim first As String
-        Dim revange As New StringBuilder("APOP ")
+        Dim apopCommand As New StringBuilder("APOP ")
         Dim separate(0) As Char
         separate(0) = " "
         Dim reader As StreamReader = New StreamReader(localStream)
@@ -181,7 +180,7 @@ Public Class Pop3ForwardService
                         Case "USER"
                             Dim tmparray() As String = temp.Split(separate)
                             If tmparray.Length > 1 Then
-                                revange.Append(tmparray(1) & " ")
+                                apopCommand.Append(tmparray(1) & " ")
                                 temp = ""
                                 Dim serverUserRequest As String = "+OK Password required for " & tmparray(1)
                                 Dim serverUserRequestBytes As Byte() = Encoding.ASCII.GetBytes(serverUserRequest & vbCrLf)
@@ -195,9 +194,9 @@ Public Class Pop3ForwardService
                         Case "PASS"
                             Dim tmparray() As String = temp.Split(separate)
                             If tmparray.Length > 1 Then
-                                revange.Append(md5make(times, tmparray(1)))
+                                apopCommand.Append(md5make(times, tmparray(1)))
 
-                                temp = revange.ToString
+                                temp = apopCommand.ToString
                             End If
                     End Select
                 End If
