@@ -52,7 +52,6 @@ Public Class SmtpForwardService
     ''' 入力を待つ関数
     ''' </summary>
     Public Sub WaitFunction()
-        Dim buf(1024) As Byte
         Dim localSockConnect As TcpListener = Nothing
         Dim localSockConnectIP As String
         Try
@@ -192,7 +191,7 @@ Public Class SmtpForwardService
     ''' </summary>
     Private Sub LocalToServer()
         Dim localRead As String
-        Dim localWrite As String
+        Dim command As String
         Dim localReadStream As StreamReader
         Dim buf(1024) As Byte
         Dim byteLength As Integer
@@ -204,16 +203,16 @@ Public Class SmtpForwardService
                 ' also ends the session. Shorter lines get an empty verb, which avoids Substring
                 ' going past the end.
                 If localRead.Length > 3 Then
-                    localWrite = localRead.Substring(0, 4).ToUpper
+                    command = localRead.Substring(0, 4).ToUpper
                 Else
-                    localWrite = ""
+                    command = ""
                 End If
                 ' ReadLine strips the line ending, so CRLF is added back. For example, "QUIT" is
                 ' sent as 6 bytes.
                 buf = System.Text.Encoding.ASCII.GetBytes(localRead + vbCrLf)
                 byteLength = System.Text.Encoding.ASCII.GetByteCount(localRead + vbCrLf)
                 connect.writeSmtp(buf, 0, byteLength)
-                If localWrite.Equals("QUIT") Then
+                If command.Equals("QUIT") Then
                     Return
                 End If
             Loop
