@@ -35,26 +35,26 @@ Public Class FindEnptyPort
     Private Sub openPort()
         Dim netStream As NetworkStream
         Dim tcpClient As TcpClient
-        Dim th2 As Thread
+        Dim writerThread As Thread
         Try
-            Dim fileWriter As StreamReader
+            Dim reader As StreamReader
             Dim readText As String
             Dim listener As New TcpListener(port)
             listener.Start()
 
-            th2 = New Thread(AddressOf writeSocket)
-            th2.Start()
+            writerThread = New Thread(AddressOf writeSocket)
+            writerThread.Start()
             '書き込み側が接続できなかったときは、来ない接続を待たない
-            th2.Join()
+            writerThread.Join()
             If Not listener.Pending() Then
                 listener.Stop()
                 Throw New System.Exception
             End If
             tcpClient = listener.AcceptTcpClient()
             netStream = tcpClient.GetStream
-            fileWriter = New StreamReader(netStream)
+            reader = New StreamReader(netStream)
             listener.Stop()
-            readText = fileWriter.ReadLine()
+            readText = reader.ReadLine()
 
             If Not readText.Equals("UsefulMailerText") Then
                 Throw New System.Exception
@@ -64,7 +64,7 @@ Public Class FindEnptyPort
             Throw New System.Exception
 
         Finally
-            th2.Abort()
+            writerThread.Abort()
 
             netStream.Close()
             tcpClient.Close()
