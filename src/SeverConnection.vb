@@ -59,8 +59,7 @@ Public Class SeverConnection
             Return
         End If
         Try
-            Dim str As String = ""
-            sshcon.Disconnect(str)
+            sshcon.Disconnect("")
             sshcon = Nothing
         Catch e As Threading.ThreadAbortException
             'Exitボタン用のcatch
