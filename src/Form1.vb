@@ -45,7 +45,7 @@ Partial Public Class Form1
         existsProcess = Process.GetProcessesByName(thisProcess)
         ' The process list includes this instance, so an upper bound above 0 means at least two
         ' are running. Example: one copy gives a 1-element array with UBound 0.
-        If CInt(UBound(existsProcess)) > 0 Then
+        If UBound(existsProcess) > 0 Then
             MessageBox.Show("UserfulMailerは同時に複数起動できません。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Application.Exit()
             Return
@@ -174,7 +174,7 @@ Partial Public Class Form1
     Private Sub MenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem7.Click
 
         Dim listViewSelect As ListView.SelectedIndexCollection = ListView1.SelectedIndices
-        Dim f As DialogResult
+        Dim result As DialogResult
 
         If listViewSelect.Count = 0 Then
             MessageBox.Show("設定を変更するアカウントを選択してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -183,12 +183,12 @@ Partial Public Class Form1
 
         ' The row index is passed as an accountList index, which holds because rows are added in
         ' account order. MultiSelect is off, so Item(0) is the only selection.
-        Dim frmSetting As New Setting(accountList, CInt(listViewSelect.Item(0)))
+        Dim frmSetting As New Setting(accountList, listViewSelect.Item(0))
 
-        f = frmSetting.ShowDialog
+        result = frmSetting.ShowDialog
         ' Setting never closes with OK: OK, Cancel and delete all end in Me.Close (Cancel), so
         ' Account.dat is reloaded and the services restart with what it holds after each of them.
-        If f <> DialogResult.OK Then
+        If result <> DialogResult.OK Then
             Call StopService()
             Call StartService()
         End If
