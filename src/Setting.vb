@@ -76,7 +76,7 @@ Public Class Setting
         'メールチェック機能
         checkmail.Checked = account.getCheckMail()
         pop3ID.Text = account.getPop3ID()
-        pop3PASS.Text = account.getPop3Pass.ToString
+        pop3PASS.Text = account.getPop3Pass()
 
         apop1.Checked = account.getApop()
 
@@ -110,9 +110,9 @@ Public Class Setting
 
             'ポートが与えられていなければ、ポートを見つける
             If account.getLocalPOP3Port = 0 Then
-                Dim Port As New FindEnptyPort
+                Dim findPort As New FindEnptyPort
                 ' POP3 ports are searched in 10110–10210. SMTP uses 10025–10125.
-                account.setLocalPOP3Port(Port.getEnptyPort(10110, 10210))
+                account.setLocalPOP3Port(findPort.getEnptyPort(10110, 10210))
             End If
 
         ElseIf ApopForward.Checked = False And account.getPOP3Forward = False Then
@@ -129,7 +129,7 @@ Public Class Setting
     ''' <summary>
     ''' Apop用ローカルポートを自動設定
     ''' </summary>
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apopPop3AutoPort.Click
+    Private Sub apopPop3AutoPort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles apopPop3AutoPort.Click
         Dim findPort As New FindEnptyPort
         ' The result goes through apopPop3LocalPort_TextChanged, which stores it on the
         ' account.
@@ -274,8 +274,8 @@ Public Class Setting
             Lpop3LocalPort.Enabled = True
             'ポートが与えられていなければ、ポートを見つける
             If account.getLocalPOP3Port = 0 Then
-                Dim Port As New FindEnptyPort
-                account.setLocalPOP3Port(Port.getEnptyPort(10110, 10210))
+                Dim findPort As New FindEnptyPort
+                account.setLocalPOP3Port(findPort.getEnptyPort(10110, 10210))
             End If
             ' Setting Text raises TextChanged, which writes the same port back to the account.
             sshPop3LocalPort.Text = account.getLocalPOP3Port.ToString
@@ -318,8 +318,8 @@ Public Class Setting
             LsmtpLocalPort.Enabled = True
             'ポートが与えられていなければ、ポートを見つける
             If account.getLocalSMTPPort = 0 Then
-                Dim Port As New FindEnptyPort
-                account.setLocalSMTPPort(Port.getEnptyPort(10025, 10125))
+                Dim findPort As New FindEnptyPort
+                account.setLocalSMTPPort(findPort.getEnptyPort(10025, 10125))
             End If
             sshSmtpLocalPort.Text = account.getLocalSMTPPort.ToString
             sshSmtpLocalPort.Enabled = True
