@@ -118,7 +118,7 @@ Public Class AccountFile
         End Try
     End Sub
 
-    Public Function LoadAccount(ByVal filename As String, ByRef array As ArrayList)
+    Public Sub LoadAccount(ByVal filename As String, ByRef array As ArrayList)
         Dim fileReader As StreamReader
         Dim fileStream As FileStream
         Dim account As Account
@@ -245,7 +245,7 @@ Public Class AccountFile
 
             End Try
         End Try
-    End Function
+    End Sub
 
 
     Private Function DESEncord(ByRef sorce As String) As String
