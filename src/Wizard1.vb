@@ -272,7 +272,7 @@ Public Class Wizard1
                 End If
             Case 4
                 '確認変数・空きポート検査クラスの生成
-                Dim errorflg As Boolean = True
+                Dim portsOk As Boolean = True
                 Dim portFinder As FindEnptyPort
                 Dim enptyPortNum As Integer
 
@@ -287,7 +287,7 @@ Public Class Wizard1
                             wizardAccount.setLocalPOP3Port(enptyPortNum)
                         Else
                             MessageBox.Show("空きポートの自動検出に失敗しました。手動で設定してください。" & vbCrLf & "なおアンチウィルスソフトなどでファイアウォールを使用している場合は任意のポートを空けて手動設定してください。詳しくは付属のヘルプをお読みください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                            errorflg = False
+                            portsOk = False
                         End If
                     End If
                     If wizardAccount.getSMTPForward Then
@@ -296,14 +296,14 @@ Public Class Wizard1
                             wizardAccount.setLocalSMTPPort(enptyPortNum)
                         Else
                             MessageBox.Show("空きポートの自動検出に失敗しました。手動で設定してください。" & vbCrLf & "なおアンチウィルスソフトなどでファイアウォールを使用している場合は任意のポートを空けて手動設定してください。詳しくは付属のヘルプをお読みください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Question)
-                            errorflg = False
+                            portsOk = False
                         End If
                     End If
                 Else
                     If wizardAccount.getPOP3Forward Then
                         If Not Integer.TryParse(LocalPOP3Port.Text, Nothing) Then
                             MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            errorflg = False
+                            portsOk = False
                         Else
                             wizardAccount.setLocalPOP3Port(Integer.Parse(LocalPOP3Port.Text))
                         End If
@@ -311,7 +311,7 @@ Public Class Wizard1
                     If wizardAccount.getSMTPForward Then
                         If Not Integer.TryParse(LocalSMTPPort.Text, Nothing) Then
                             MessageBox.Show("ポート番号を入力してください。", "UsefulMailer", MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            errorflg = False
+                            portsOk = False
                         Else
                             wizardAccount.setLocalSMTPPort(Integer.Parse(LocalSMTPPort.Text))
                         End If
@@ -319,7 +319,7 @@ Public Class Wizard1
                 End If
 
                 'ポートチェック完了
-                If errorflg Then
+                If portsOk Then
                     state += 1
                 End If
             Case 5
